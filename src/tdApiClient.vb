@@ -104,10 +104,10 @@ Public Class tdApiClient
 
         Main.labelScannedUserFullName.Text = userFullName & vbCrLf & eventTypeFullName
 
-        ' A non-gravatar value such as "a.png" is loaded from the thumbnail base followed by
-        ' "a.png".
+        ' A non-gravatar value such as "a.png" is loaded from the thumbnail base (the apiThumbURL
+        ' setting) followed by "a.png".
         If (scannedAvatarUrl.IndexOf("gravatar") = -1) Then
-            Main.PictureBoxUser.LoadAsync("https://app.timetrack.example/api_thumb/" & scannedAvatarUrl)
+            Main.PictureBoxUser.LoadAsync(My.Settings.apiThumbURL & scannedAvatarUrl)
         Else
             Main.PictureBoxUser.LoadAsync(scannedAvatarUrl)
         End If
