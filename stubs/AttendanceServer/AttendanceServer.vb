@@ -11,8 +11,8 @@ Imports Newtonsoft.Json.Linq
 Public Module AttendanceServer
     ReadOnly folder As String = Path.GetDirectoryName(GetType(AttendanceServer).Assembly.Location)
     ReadOnly data As JObject = JObject.Parse(File.ReadAllText(Path.Combine(folder, "people.json")))
-    ''' <summary>The event types recorded for each RFID tag, oldest first.</summary>
-    ReadOnly events As New Dictionary(Of String, List(Of String))
+    ''' <summary>The last event type recorded for each RFID tag.</summary>
+    ReadOnly lastEvent As New Dictionary(Of String, String)
     ReadOnly lastScan As New Dictionary(Of String, DateTime)
     Dim repeatWindow As TimeSpan
 
@@ -69,9 +69,8 @@ Public Module AttendanceServer
             Return New JObject(New JProperty("scan_msg", CStr(person("full_name")) & ": card already scanned " & CInt((now - lastScan(rfidTag)).TotalSeconds) & " s ago"))
         End If
         lastScan(rfidTag) = now
-        If Not events.ContainsKey(rfidTag) Then events(rfidTag) = New List(Of String)
-        Dim eventType = If(events(rfidTag).Count Mod 2 = 0, "check_in", "check_out")
-        events(rfidTag).Add(eventType)
+        Dim eventType = If(lastEvent.ContainsKey(rfidTag) AndAlso lastEvent(rfidTag) = "check_in", "check_out", "check_in")
+        lastEvent(rfidTag) = eventType
         Console.WriteLine(now.ToString("s") & " " & rfidTag & " " & eventType)
 
         Dim avatarUrl = CStr(person("avatar"))
