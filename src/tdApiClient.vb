@@ -106,7 +106,9 @@ Public Class tdApiClient
 
         ' A non-gravatar value such as "a.png" is loaded from the thumbnail base (the apiThumbURL
         ' setting) followed by "a.png".
-        If (scannedAvatarUrl.IndexOf("gravatar") = -1) Then
+        If scannedAvatarUrl = "" Then
+            ' No avatar_url in the reply: the photo stays cleared.
+        ElseIf (scannedAvatarUrl.IndexOf("gravatar") = -1) Then
             Main.PictureBoxUser.LoadAsync(My.Settings.apiThumbURL & scannedAvatarUrl)
         Else
             Main.PictureBoxUser.LoadAsync(scannedAvatarUrl)

@@ -105,6 +105,10 @@ Public Class TorteDorTests
         Assert.IsTrue(pump(Function() main.labelRfidScanStatus.Text.StartsWith("Ana Popescu: card already scanned")), main.textBoxLog.Text)
         Assert.IsFalse(main.labelScannedUserFullName.Visible)
 
+        scan("0004500000")
+        Assert.IsTrue(pump(Function() main.labelScannedUserFullName.Visible), "a reply with no avatar_url: " & main.textBoxLog.Text)
+        Assert.IsNull(main.PictureBoxUser.Image)
+
         Threading.Thread.Sleep(1100)
         scan("0004512345")
         Assert.IsTrue(pump(Function() main.labelScannedUserFullName.Text = "Ana Popescu" & vbCrLf & "Ieșire înregistrată"), main.textBoxLog.Text)
