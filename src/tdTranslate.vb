@@ -57,6 +57,7 @@ Module tdTranslate
     Private Function initTranslationDictionary()
         dictionaryRo.Add("Scan your RFID card", "Scaneaza cardul RFID")
         dictionaryRo.Add("Device serial number", "Serie dispozitiv ")
+        dictionaryRo.Add("RFID device serial number", "Serie dispozitiv RFID:")
         dictionaryRo.Add("JalraZo PIN Client V:", "Client JalraZo PIN V:")
         dictionaryRo.Add("Device ID", "Serie dispozitiv")
         dictionaryRo.Add("Settings", "Setari")
