@@ -107,7 +107,7 @@ Public Class TorteDorTests
 
         scan("0004500000")
         Assert.IsTrue(pump(Function() main.labelScannedUserFullName.Visible), "a reply with no avatar_url: " & main.textBoxLog.Text)
-        Assert.IsNull(main.PictureBoxUser.Image)
+        Assert.AreEqual("", main.PictureBoxUser.ImageLocation, "no photo is asked for")
 
         Threading.Thread.Sleep(1100)
         scan("0004512345")
