@@ -52,7 +52,7 @@ Public Class tdApiClient
         Try
             ' A missing scan_msg converts to Nothing, and in Visual Basic Nothing = "" is True, so
             ' a missing message and an empty one both go on to the user data.
-            errorJsonString = root("api_reply")(key:="scan_msg")
+            errorJsonString = root("api_reply")("scan_msg")
 
             If Not errorJsonString = "" Then
                 Main.updateRfidScanStatus(errorJsonString, False)
@@ -68,8 +68,8 @@ Public Class tdApiClient
         ' A missing user object or event list throws here; a missing field inside user comes back
         ' as Nothing instead.
         Try
-            scannedAvatarUrl = root("api_reply")("user")(key:="avatar_url")
-            userFullName = root("api_reply")("user")(key:="full_name")
+            scannedAvatarUrl = root("api_reply")("user")("avatar_url")
+            userFullName = root("api_reply")("user")("full_name")
             eventType = root("api_reply")("event")(0)("event_type")
         Catch ex As Exception
 
