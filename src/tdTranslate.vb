@@ -54,7 +54,7 @@ Module tdTranslate
     Sub setLanguage(newLanguage As String)
         currentLanguage = newLanguage
     End Sub
-    Private Function initTranslationDictionary()
+    Private Sub initTranslationDictionary()
         dictionaryRo.Add("Scan your RFID card", "Scaneaza cardul RFID")
         dictionaryRo.Add("Device serial number", "Serie dispozitiv ")
         dictionaryRo.Add("RFID device serial number", "Serie dispozitiv RFID:")
@@ -103,5 +103,5 @@ Module tdTranslate
         dictionaryRo.Add("Waiting for RFID Reader", "Cititorul RFID se conecteaza, va rugam asteptati")
 
         isInited = True
-    End Function
+    End Sub
 End Module
