@@ -48,14 +48,14 @@ Public Class tdApiClient
             Exit Sub
         End Try
 
-        Dim errorJsonString As String
+        Dim scanMessage As String
         Try
             ' A missing scan_msg converts to Nothing, and in Visual Basic Nothing = "" is True, so
             ' a missing message and an empty one both go on to the user data.
-            errorJsonString = root("api_reply")("scan_msg")
+            scanMessage = root("api_reply")("scan_msg")
 
-            If Not errorJsonString = "" Then
-                Main.updateRfidScanStatus(errorJsonString, False)
+            If Not scanMessage = "" Then
+                Main.updateRfidScanStatus(scanMessage, False)
                 Main.goHome()
                 Exit Sub
             End If
